@@ -44,6 +44,7 @@ Public Class Travaux
         IO.File.Copy(Process.GetCurrentProcess().MainModule.FileName, mono)
         Process.Start("chmod", "+x " & premier & " " & mono).WaitForExit()
         Dim enCours As Process = Process.Start(premier, "60")
+        Threading.SpinWait.SpinUntil(Function() Process.GetProcessesByName("ZapIcones").Length > 0, 5000)
         Try
             Dim second As Process = Process.Start(mono, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZapIcones.exe"))
             Assert.True(second.WaitForExit(30000))
