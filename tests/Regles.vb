@@ -162,7 +162,7 @@ Public Class Regles
         Select_Proc.Nom = "x"
         Lecture_proc(9)
         Assert.Equal("x", Select_Proc.Nom)
-        Reglages().FichierCONF = "/nulle/part.xml"
+        IO.File.Delete(Reglages().FichierCONF)
         Charger_Proc()
         Assert.Equal(4, Nb_Proc)
     End Sub
