@@ -29,9 +29,7 @@ Public Class XMLFile
     End Function
 
     Public Sub CreateAttribute(ByVal chemin As String, ByVal nom As String, ByVal valeur As String, ByVal index As Integer)
-        Dim attribut As XmlAttribute = Document.CreateAttribute(nom)
-        attribut.Value = valeur
-        Noeud(chemin, index).Attributes.Append(attribut)
+        SetAttribute(chemin, nom, valeur, index)
     End Sub
 
     Public Sub SetAttribute(ByVal chemin As String, ByVal nom As String, ByVal valeur As String, ByVal index As Integer)
