@@ -432,8 +432,8 @@ Partial Class Form1
 
 
     ''' <summary>
-    ''' Only manual mode reapplies the saved icon state. In auto-only mode this changes nothing but
-    ''' b_inactif.
+    ''' Manual mode reapplies the icon state saved before the idle time; otherwise the icons are
+    ''' shown.
     ''' </summary>
     Private Sub Afficher_tout_Inactif()
 
@@ -444,6 +444,8 @@ Partial Class Form1
             If .b_Mode_Manuel Then
                 'afficher icones
                 HideIcones(.b_hide_icones_avant)
+            Else
+                HideIcones(False)
             End If
 
         End With
@@ -519,8 +521,8 @@ Partial Class Form1
                 End If
 
                 ' The new state is saved so manual mode can restore it at the next start. This is
-                ' skipped during shutdown.
-                If b_ARRET_ZAPICONES = False Then
+                ' skipped during shutdown and while idle.
+                If b_ARRET_ZAPICONES = False And b_inactif = False Then
                     .b_hide_icones_avant = blnValue
                     .Save()
                 End If
@@ -546,12 +548,13 @@ Partial Class Form1
     ''' </summary>
     Public Sub MAJ_Autostart_with_windows(ByVal val As Integer)
         Try
-            Dim registry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-            If val = 1 Then
-                registry.SetValue(Application.ProductName, Application.ExecutablePath)
-            Else
-                registry.DeleteValue(Application.ProductName)
-            End If
+            Using registry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+                If val = 1 Then
+                    registry.SetValue(Application.ProductName, Application.ExecutablePath)
+                Else
+                    registry.DeleteValue(Application.ProductName)
+                End If
+            End Using
         Catch ex As Exception
             If Mode_Debug Then MsgBox(ex.Message)
         End Try
@@ -698,7 +701,7 @@ Partial Class Form1
                         Else
                             Modif_Icone()
                             Masquer_tout()
-                            Eteindre_ECRAN()
+                            If .b_action_ecran_auto Then Eteindre_ECRAN()
 
                         End If
 

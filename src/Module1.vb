@@ -113,7 +113,7 @@ Module Module1
     End Function
 
     Private Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" ( _
-        ByVal procHandle As IntPtr, ByVal min As Int32, ByVal max As Int32) As Boolean
+        ByVal procHandle As IntPtr, ByVal min As IntPtr, ByVal max As IntPtr) As Boolean
 
 
     '=> Fonction qui limite la mémoire utilisée
@@ -123,7 +123,7 @@ Module Module1
         ' moving its pages out of RAM.
         Try
             Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.GetCurrentProcess()
-            SetProcessWorkingSetSize(proc.Handle, -1, -1)
+            SetProcessWorkingSetSize(proc.Handle, New IntPtr(-1), New IntPtr(-1))
         Catch ex As Exception
             If Mode_Debug Then
                 MsgBox(ex.Message)

@@ -13,11 +13,11 @@ Friend Class clsAppBarMessage
     ' where the Structure looks like this
     Private Structure APPBARDATA
         Dim cbSize As Integer
-        Dim hwnd As Integer
+        Dim hwnd As IntPtr
         Dim uCallbackMessage As Integer
         Dim uEdge As Integer
         Dim rc As RECT
-        Dim lParam As Integer
+        Dim lParam As IntPtr
     End Structure
     ' The structure will hold an RECT structure defined here
     Private Structure RECT
@@ -102,6 +102,7 @@ Friend Class clsAppBarMessage
     Private Sub sGetSHAppBarMessage()
         ' The position call fills ABD.rc. Only the state call's return value is kept, as a bit
         ' mask of the ABS_ flags.
+        ABD.cbSize = Marshal.SizeOf(ABD)
         SHAppBarMessage(ABM_GETTASKBARPOS, ABD)
         Ret = SHAppBarMessage(ABM_GETSTATE, ABD)
     End Sub

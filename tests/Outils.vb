@@ -89,12 +89,27 @@ Module Outils
     Function Rundll32() As String
         Dim dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(IO.Path.Combine(dossier, "system32"))
-        Dim exe As String = IO.Path.Combine(dossier, "system32", "rundll32.exe")
-        Dim appels As String = IO.Path.Combine(dossier, "appels")
+        Environment.SetEnvironmentVariable("windir", dossier)
+        Return Enregistreur(IO.Path.Combine(dossier, "system32", "rundll32.exe"), IO.Path.Combine(dossier, "appels"))
+    End Function
+
+    ''' <summary>The same for the nircmd.exe that the program starts from its own folder.</summary>
+    Function Nircmd() As String
+        Return Enregistreur(IO.Path.Combine(Application.StartupPath, "nircmd.exe"), IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName()))
+    End Function
+
+    Private Function Enregistreur(ByVal exe As String, ByVal appels As String) As String
         IO.File.WriteAllText(exe, "#!/bin/sh" & vbLf & "echo ""$*"" >> '" & appels & "'" & vbLf)
         Process.Start("chmod", "+x " & exe).WaitForExit()
-        Environment.SetEnvironmentVariable("windir", dossier)
         Return appels
+    End Function
+
+    ''' <summary>Whether the desktop icons show, asked of the window that HideIcones hides.</summary>
+    Function IconesVisibles(ByVal f As Form1) As Boolean
+        Dim icones = Appeler(f, "GetWindow", Appeler(f, "GetWindow", Appeler(f, "FindWindow", "Progman", Nothing), 5), 5)
+        Dim avant As Integer = Appeler(f, "ShowWindow", icones, 0)
+        Appeler(f, "ShowWindow", icones, avant * 5)
+        Return avant <> 0
     End Function
 
 End Module

@@ -119,6 +119,7 @@ Public Class Travaux
 
         NouvelleListe("wmplayer")
         Dim appels = Rundll32()
+        Dim ecran = Nircmd()
         Tic(f, "Timer3")
         For i = 1 To 60
             Assert.False(b_inactif)
@@ -126,9 +127,33 @@ Public Class Travaux
             Tic(f, "Timer2")
         Next
         Assert.True(b_inactif)
-        Assert.True(s.b_hide_icones_avant)
+        Assert.False(IconesVisibles(f))
         Assert.Equal("ZapIcones", f.ntInc.Text)
         Assert.Equal("user32.dll,LockWorkStation", IO.File.ReadAllText(appels).Trim())
+        Assert.Contains("monitor off", IO.File.ReadAllText(ecran))
+
+        ' Input shows the icons again, in manual mode too where they were shown before.
+        Ecrire(f, "Pos_X_old", Control.MousePosition.X + 100)
+        Tic(f, "Timer3")
+        Assert.True(IconesVisibles(f))
+        f.ManuelToolStripMenuItem.PerformClick()
+        Ecrire(f, "t_auto", 59.0)
+        Tic(f, "Timer2")
+        Assert.False(IconesVisibles(f))
+        Ecrire(f, "Pos_X_old", Control.MousePosition.X + 100)
+        Tic(f, "Timer3")
+        Assert.True(IconesVisibles(f))
+
+        ' The screen stays on at the idle time when only its set hour is chosen.
+        f.Monitor_Off_Auto.PerformClick()
+        s.b_action_ecran_prog = True
+        s.choix_Screen_HH = ""
+        s.Save()
+        ecran = Nircmd()
+        Ecrire(f, "t_auto", 59.0)
+        Tic(f, "Timer2")
+        Assert.True(b_inactif)
+        Assert.DoesNotContain("monitor off", IO.File.ReadAllText(ecran))
     End Sub
 
     <Fact>
