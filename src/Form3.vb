@@ -44,7 +44,7 @@ Public Class Form3
                 .BeginUpdate()
                 ' Slots with no name are skipped, so the row index numero can lag i. If slot 2 is
                 ' empty, slot 3 becomes row 1 with Id "3".
-                For i = 1 To Nb_proc
+                For i = 1 To Nb_Proc
                     Call Lecture_proc(i)
                     If Select_Proc.Nom <> Nothing Then
                         .Items.Add(i)
@@ -61,7 +61,7 @@ Public Class Form3
         Try
             If txt_Proc.Text <> Nothing Then
                 NEW_Proc.Nom = txt_Proc.Text
-                Ajouter_proc()
+                Ajouter_Proc()
                 Afficher_LV()
             End If
         Catch ex As Exception
@@ -77,7 +77,7 @@ Public Class Form3
             If txt_Proc.Text <> Nothing Then
                 ' The slot deleted is the selected row's, not the typed name. With no selection
                 ' nothing is removed.
-                Call Effacer_proc(LV_Proc.SelectedItems(0).Text)
+                Call Effacer_Proc(LV_Proc.SelectedItems(0).Text)
                 Afficher_LV()
             End If
         Catch ex As Exception
