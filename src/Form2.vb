@@ -7,13 +7,13 @@ Public Class Form2
         Me.Hide()
         'init 24 premiers items 00 à 23
         DUD_H.Items.Clear()
-        For i As Integer = 00 To 23
+        For i As Integer = 0 To 23
             ' Two-digit text, e.g. 7 gives "07", so stored values such as "07" match an item.
             DUD_H.Items.Add(Format(i, "00"))
         Next
         'init 60 premiers items 00 à 59
         DUD_M.Items.Clear()
-        For i As Integer = 00 To 59
+        For i As Integer = 0 To 59
             DUD_M.Items.Add(Format(i, "00"))
         Next
 
