@@ -765,10 +765,10 @@ Partial Class Form1
         For i = 1 To 255
 
             Select Case i
-                ' Codes 77 and 91 are VK_ACTION and VK_LWIN above. Skipping them keeps the Win+M
-                ' keystrokes that Minimize_windows injects from counting as user activity, so they
-                ' do not cancel the idle state they belong to.
-                Case 76, 77, 91, 121, 122, 123
+                ' Skipping VK_ACTION and VK_LWIN keeps the Win+M keystrokes that Minimize_windows
+                ' injects from counting as user activity, so they do not cancel the idle state they
+                ' belong to.
+                Case 76, VK_ACTION, VK_LWIN, 121, 122, 123
                 Case Else
 
                     ' GetAsyncKeyState returns a negative value when the key is down at the moment
