@@ -643,7 +643,7 @@ Partial Class Form1
 
         On Error Resume Next
 
-        Static t1 As Boolean = False
+        Static b_orange As Boolean = False
 
 
         ' Timer2 ticks every 1000 ms, so t_auto counts seconds since the last input seen by
@@ -672,14 +672,14 @@ Partial Class Form1
 
                         End If
 
-                        ' t1 is Static across ticks, so the icon alternates each second between
-                        ' orange and the normal state.
-                        If t1 = True Then
-                            t1 = False
+                        ' b_orange is Static across ticks, so the icon alternates each second
+                        ' between orange and the normal state.
+                        If b_orange = True Then
+                            b_orange = False
                             Modif_Icone()
 
                         Else
-                            t1 = True
+                            b_orange = True
                             ntInc.Icon = My.Resources.orange
                         End If
                     End If
