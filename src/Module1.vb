@@ -92,13 +92,11 @@ Module Module1
     ''' gives True.
     ''' </summary>
     Public Function string_boolean(ByVal s As String) As Boolean
-        Dim ret As Boolean
         If s = "0" Then
-            ret = False
+            Return False
         Else
-            ret = True
+            Return True
         End If
-        Return ret
     End Function
 
     ''' <summary>
@@ -107,9 +105,7 @@ Module Module1
     ''' OverflowException.
     ''' </summary>
     Public Function string_integer(ByVal s As String) As Integer
-        Dim ret As Integer
-        ret = CInt(Val(s))
-        Return ret
+        Return CInt(Val(s))
     End Function
 
     Private Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" ( _
