@@ -21,9 +21,9 @@ Friend Class clsAppBarMessage
     End Structure
     ' The structure will hold an RECT structure defined here
     Private Structure RECT
-        Dim Left_Renamed As Integer
+        Dim Left As Integer
         Dim Top As Integer
-        Dim Right_Renamed As Integer
+        Dim Right As Integer
         Dim Bottom As Integer
     End Structure
     ' The message type which will be sent to Windows taskbar is one of the integers below
@@ -56,17 +56,17 @@ Friend Class clsAppBarMessage
         End Get
     End Property
 
-    Public ReadOnly Property Left_Renamed() As Integer
+    Public ReadOnly Property Left() As Integer
         Get
             sGetSHAppBarMessage()
-            Left_Renamed = ABD.rc.Left_Renamed
+            Left = ABD.rc.Left
         End Get
     End Property
 
-    Public ReadOnly Property Right_Renamed() As Integer
+    Public ReadOnly Property Right() As Integer
         Get
             sGetSHAppBarMessage()
-            Right_Renamed = ABD.rc.Right_Renamed
+            Right = ABD.rc.Right
         End Get
     End Property
 
@@ -95,7 +95,7 @@ Friend Class clsAppBarMessage
     Public ReadOnly Property Width() As Integer
         Get
             sGetSHAppBarMessage()
-            Width = ABD.rc.Right_Renamed - ABD.rc.Left_Renamed
+            Width = ABD.rc.Right - ABD.rc.Left
         End Get
     End Property
 
@@ -112,7 +112,7 @@ Friend Class clsAppBarMessage
             ' Both sides are in twips, so this compares pixel height with screen height. At 15
             ' twips per pixel, 1080 px gives 16200 on each side. A left edge at or below 0 also
             ' accepts negative values.
-            IsBarOnLeft = Left_Renamed <= 0 And Height * VB6.TwipsPerPixelY() >= VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height)
+            IsBarOnLeft = Left <= 0 And Height * VB6.TwipsPerPixelY() >= VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height)
         End Get
     End Property
 
@@ -121,14 +121,14 @@ Friend Class clsAppBarMessage
             IsBarOnRight = False
             ' And does not short-circuit, so every operand runs and each property read calls the
             ' API again.
-            If Top <= 0 And Right_Renamed * VB6.TwipsPerPixelX() >= VB6.PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) And Height * VB6.TwipsPerPixelY() >= VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) Then IsBarOnRight = True
+            If Top <= 0 And Right * VB6.TwipsPerPixelX() >= VB6.PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) And Height * VB6.TwipsPerPixelY() >= VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) Then IsBarOnRight = True
         End Get
     End Property
 
     Public ReadOnly Property IsBarOnTop() As Boolean
         Get
             IsBarOnTop = False
-            If Top <= 0 And Left_Renamed <= 0 Then
+            If Top <= 0 And Left <= 0 Then
                 If Width * VB6.TwipsPerPixelX() >= VB6.PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) Then
                     IsBarOnTop = True
                 End If
@@ -141,7 +141,7 @@ Friend Class clsAppBarMessage
             IsBarOnBottom = False
             ' Height + Top is the bottom edge, so this checks that the bar reaches the bottom of
             ' the screen.
-            If Left_Renamed <= 0 And (Height + Top) * VB6.TwipsPerPixelY() >= VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) Then
+            If Left <= 0 And (Height + Top) * VB6.TwipsPerPixelY() >= VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) Then
                 If Width * VB6.TwipsPerPixelX() >= VB6.PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) Then
                     IsBarOnBottom = True
                 End If
@@ -149,11 +149,11 @@ Friend Class clsAppBarMessage
         End Get
     End Property
 
-    Private Sub Class_Initialize_Renamed()
+    Private Sub Class_Initialize()
         sGetSHAppBarMessage()
     End Sub
     Public Sub New()
         MyBase.New()
-        Class_Initialize_Renamed()
+        Class_Initialize()
     End Sub
 End Class
