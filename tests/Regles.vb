@@ -1,4 +1,4 @@
-''' <summary>The rules the jobs rest on.</summary>
+''' <summary>The rules that the program's actions rest on.</summary>
 Public Class Regles
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>One short test for each job in shared/JOBS.md.</summary>
+''' <summary>One short test for each thing the program does from its tray menu and forms.</summary>
 Public Class Travaux
 
     <Fact>
